@@ -21,7 +21,7 @@ Partial Class FormTestStyleSheetParse
 	Private Sub InitializeComponent()
 		Me.DataGrid1 = New com.sap.bi.et.wad.ui.Forms.DataGrid
 		Me.Button1 = New com.sap.bi.et.wad.ui.Forms.Button
-		Me.txtCSSFN = New com.sap.bi.et.wad.ui.Controls.BExFileSelectBox
+		Me.txtCSSFN = New com.sap.bi.et.common.BExControls.BExFileSelectBox
 		Me.btnLoad = New com.sap.bi.et.wad.ui.Forms.Button
 		CType(Me.DataGrid1, System.ComponentModel.ISupportInitialize).BeginInit()
 		Me.SuspendLayout()

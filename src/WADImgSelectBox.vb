@@ -9,6 +9,7 @@ Public Class WADImgSelectBox
 	''' </summary>
 	Public Sub New()
 		MyBase.New()
+		InitializeComponent()
 		MyBase.Mode = CType(0, com.sap.bi.et.common.BExControls.BExFileSelectBox.BExFileSelectMode)
 		MyBase.Foldername = WADMimeServer.GetDefaultDir(WADMimeServer.EnumMimeType.img)
 		Me.Text = WADMimeServer.GetDefaultDir(WADMimeServer.EnumMimeType.img)

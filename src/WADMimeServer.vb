@@ -21,7 +21,7 @@ Public Class WADMimeServer
         SCRIPT
     End Enum
 
-    Friend Shared msDTSMimes As New Data.DTSMimeDirectories
+    Friend Shared msDTSMimes As New DTSMimeDirectories
 
 
     ''' <summary>
@@ -46,7 +46,7 @@ Public Class WADMimeServer
     ''' empty table returns Nothing.
     ''' </summary>
     Public Shared Function GetDefaultDir(ByVal iMimetype As EnumMimeType) As String
-        Dim xx As Data.DTSMimeDirectories.MIMEDIRECTORYRow
+        Dim xx As DTSMimeDirectories.MIMEDIRECTORYRow
         For Each xx In msDTSMimes.MIMEDIRECTORY.Rows
             With xx
                 Select Case iMimetype
@@ -78,7 +78,7 @@ Public Class WADMimeServer
         RectifyMimeDirectoryEntry(msDTSMimes.MIMEDIRECTORY.AddMIMEDIRECTORYRow(False, "SAP/BW/", "%TEMP%/BW/MIME/SAP/BW/", "/SAP/BW/mime/", "", "", ""))
     End Sub
 
-    Public Shared ReadOnly Property KnownMimeDirectories() As Data.DTSMimeDirectories.MIMEDIRECTORYDataTable
+    Public Shared ReadOnly Property KnownMimeDirectories() As DTSMimeDirectories.MIMEDIRECTORYDataTable
         Get
             Return msDTSMimes.MIMEDIRECTORY
         End Get
@@ -130,7 +130,7 @@ Public Class WADMimeServer
     End Sub
 
     Public Shared Sub DownloadMimesBackground()
-        For Each ilr As Data.DTSMimeDirectories.MIMEDIRECTORYRow In msDTSMimes.MIMEDIRECTORY.Rows
+        For Each ilr As DTSMimeDirectories.MIMEDIRECTORYRow In msDTSMimes.MIMEDIRECTORY.Rows
             ' A null SYNCED counts as not synchronised, so only rows explicitly switched on are
             ' downloaded.
             If Not ilr.IsSYNCEDNull AndAlso ilr.SYNCED Then
@@ -177,7 +177,7 @@ Public Class WADMimeServer
             State.Free()
             msDTSMimes.MIMEDIRECTORY.AcceptChanges()
             For Each lrmime As RSWAD.RSZWMD_X_MIME In lr_object
-                Dim xx As Data.DTSMimeDirectories.MIMEDIRECTORYRow = BExCommonData.SelectSingleRow(msDTSMimes.MIMEDIRECTORY, "MIMEDIR = '" & lrmime.NAME & "'")
+                Dim xx As DTSMimeDirectories.MIMEDIRECTORYRow = BExCommonData.SelectSingleRow(msDTSMimes.MIMEDIRECTORY, "MIMEDIR = '" & lrmime.NAME & "'")
                 If xx Is Nothing Then
                     ' Rows for newly reported folders start unsynchronised with an empty mount.
                     ' Folders already listed are left unchanged.
@@ -192,7 +192,7 @@ Public Class WADMimeServer
     ''' One leading slash is removed, for example "/SAP/BW/" becomes "SAP/BW/". The row is stamped
     ''' with the current language and system and committed, so it counts as unchanged.
     ''' </summary>
-    Private Shared Sub RectifyMimeDirectoryEntry(ByVal ilr As Data.DTSMimeDirectories.MIMEDIRECTORYRow)
+    Private Shared Sub RectifyMimeDirectoryEntry(ByVal ilr As DTSMimeDirectories.MIMEDIRECTORYRow)
         Dim ls As String = ilr.MIMEDIR
         If ilr.MIMEDIR.StartsWith("/") Then
             ls = ilr.MIMEDIR.Substring(1)
@@ -223,7 +223,7 @@ Public Class WADMimeServer
         Return iString
     End Function
 
-    Public Shared Function MimeResolveDir(ByVal lr As Data.DTSMimeDirectories.MIMEDIRECTORYRow) As String
+    Public Shared Function MimeResolveDir(ByVal lr As DTSMimeDirectories.MIMEDIRECTORYRow) As String
         Return MimeResolveDir(lr.MIMEMOUNT)
     End Function
 

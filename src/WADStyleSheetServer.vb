@@ -10,9 +10,9 @@ Imports System.Xml
 
 Public Class WADStyleSheetServer
 
-    Public Shared msDTSStyles As New Data.DTSStyleSheets
+    Public Shared msDTSStyles As New DTSStyleSheets
 
-    Public Shared ReadOnly Property KnownCSSClassNames() As Data.DTSStyleSheets.CSSCLASSNAMEDataTable
+    Public Shared ReadOnly Property KnownCSSClassNames() As DTSStyleSheets.CSSCLASSNAMEDataTable
         Get
             Return msDTSStyles.CSSCLASSNAME
         End Get
