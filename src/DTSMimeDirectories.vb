@@ -92,15 +92,6 @@ Public Class DTSMimeDirectories
             End Set
         End Property
 
-        Public Property WEBPREFIX() As String
-            Get
-                Return CStr(Me("WEBPREFIX"))
-            End Get
-            Set(ByVal Value As String)
-                Me("WEBPREFIX") = Value
-            End Set
-        End Property
-
         Public Property TMSTMP() As String
             Get
                 Return CStr(Me("TMSTMP"))
