@@ -41,8 +41,9 @@ Public Class dlgSyncMimeRepository
 
         ' Swaps the designer's own data set for the shared MIMEDIRECTORY table. The table style
         ' maps by that table name, so the columns still apply.
-        Me.dtvDirectories.Table = WADMimeServer.msDTSMimes.MIMEDIRECTORY
+        ' The grid leaves the view first: else it keeps the first row's tick from the empty set.
         Me.dtg.DataSource = WADMimeServer.msDTSMimes.MIMEDIRECTORY
+        Me.dtvDirectories.Table = WADMimeServer.msDTSMimes.MIMEDIRECTORY
         ' Runs before the bindings are added, so the bound values replace the placeholder texts.
         InitTexts()
 

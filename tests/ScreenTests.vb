@@ -52,6 +52,21 @@ Public Class ScreenTests
     End Sub
 
     <Fact>
+    Public Sub SyncDialogKeepsTheFirstRowsTickWhenTheUserMovesToAnotherRow()
+        StartMimeServer()
+        WADMimeServer.KnownMimeDirectories(0).SYNCED = True
+        WADMimeServer.KnownMimeDirectories.AddMIMEDIRECTORYRow(False, "SAP/BW/BEx/", "", "", "", "", "")
+        CommunicationFactory.Connected = False
+        Using lrOwner As New Form
+            lrOwner.Show()
+            DriveModal(Of dlgSyncMimeRepository)(Sub() dlgSyncMimeRepository.Run(lrOwner),
+                Sub(lrDlg) lrDlg.dtg.CurrentCell = New DataGridCell(1, 1))
+        End Using
+        Assert.True(WADMimeServer.KnownMimeDirectories(0).SYNCED)
+        Assert.False(WADMimeServer.KnownMimeDirectories(1).SYNCED)
+    End Sub
+
+    <Fact>
     Public Sub SyncSettingsFormShowsTheSettingsAndOnlyOKWritesThemBack()
         Dim lrSettings As New WADMimeSyncSettings With {.DownloadActive = True, .DownloadEveryNDays = 7, .DownloadSystemList = "BWD", .RemoveNonExistentFilesandFolders = False}
         For Each lbOK As Boolean In {False, True}
