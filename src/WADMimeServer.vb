@@ -177,7 +177,10 @@ Public Class WADMimeServer
             State.Free()
             msDTSMimes.MIMEDIRECTORY.AcceptChanges()
             For Each lrmime As RSWAD.RSZWMD_X_MIME In lr_object
-                Dim xx As DTSMimeDirectories.MIMEDIRECTORYRow = BExCommonData.SelectSingleRow(msDTSMimes.MIMEDIRECTORY, "MIMEDIR = '" & lrmime.NAME & "'")
+                ' Stored rows have lost their leading slash (RectifyMimeDirectoryEntry).
+                Dim ls_name As String = lrmime.NAME
+                If ls_name.StartsWith("/") Then ls_name = ls_name.Substring(1)
+                Dim xx As DTSMimeDirectories.MIMEDIRECTORYRow = BExCommonData.SelectSingleRow(msDTSMimes.MIMEDIRECTORY, "MIMEDIR = '" & ls_name & "'")
                 If xx Is Nothing Then
                     ' Rows for newly reported folders start unsynchronised with an empty mount.
                     ' Folders already listed are left unchanged.

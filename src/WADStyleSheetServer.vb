@@ -28,7 +28,7 @@ Public Class WADStyleSheetServer
         If Not StyleSheets Is Nothing Then
             For Each iStyleSheet As String In StyleSheets
                 Dim ls As String = WADMimeServer.ResolveURLToFN(iStyleSheet)
-                If BExCommonData.SelectSingleRow(msDTSStyles.STYLESHEET, "STYLESHEET='" & iStyleSheet & "'") Is Nothing AndAlso File.Exists(ls) Then
+                If BExCommonData.SelectSingleRow(msDTSStyles.STYLESHEET, "STYLESHEET='" & iStyleSheet.Replace("'", "''") & "'") Is Nothing AndAlso File.Exists(ls) Then
                     Dim ls2 As String = BExFileServices.FileToStringFN(ls)
                     LoadStyleSheet(iStyleSheet, ls2)
                 End If
@@ -97,7 +97,7 @@ Public Class WADStyleSheetServer
     ''' removed before the content is parsed.
     ''' </summary>
     Friend Shared Sub LoadStyleSheet(ByVal iStyleSheetRelativeURL As String, ByVal iStyleSheetContent As String)
-        Dim lr As Data.DataRow = BExCommonData.SelectSingleRow(msDTSStyles.STYLESHEET, "STYLESHEET='" & iStyleSheetRelativeURL & "'")
+        Dim lr As Data.DataRow = BExCommonData.SelectSingleRow(msDTSStyles.STYLESHEET, "STYLESHEET='" & iStyleSheetRelativeURL.Replace("'", "''") & "'")
         If Not lr Is Nothing Then
             lr.Delete()
         End If
@@ -108,7 +108,7 @@ Public Class WADStyleSheetServer
         Dim ls As String = iStyleSheetContent
 
         ' Remove comments
-        ls = Regex.Replace(ls, "\/\*(.*)(?=\*\/)\*\/", "")
+        ls = Regex.Replace(ls, "\/\*(.*?)(?=\*\/)\*\/", "", RegexOptions.Singleline)
 
         ' remove style properties inside '{}'
         ls = Regex.Replace(ls, "\{[^{}]+\}", "{}")
@@ -118,7 +118,7 @@ Public Class WADStyleSheetServer
         Dim mc As Match
         ' Selector text before "{" may contain only these characters, so any other character ends
         ' the run. For "div > p.x {" only " p.x {" is matched.
-        Dim rgBlock As Regex = New Regex("([a-zA-Z0-9_,:.\t ]|\s+)+\{")
+        Dim rgBlock As Regex = New Regex("([a-zA-Z0-9_,:.]|\s)+\{")
         ' Group 1 marks a pseudo-class, group 3 is the tag and group 4 the name, ending at "," or
         ' "{". "td.cell," gives td/cell, ".note {" gives an empty tag and note, and "p {" gives no
         ' dot.
@@ -175,7 +175,7 @@ Public Class WADStyleSheetServer
 
     End Sub
     Private Shared Sub RemoveStyleSheetClassnames(ByVal iStyleSheetName As String)
-        Dim lrs() As Data.DataRow = KnownCSSClassNames.Select("STYLESHEET='" & iStyleSheetName & "'")
+        Dim lrs() As Data.DataRow = KnownCSSClassNames.Select("STYLESHEET='" & iStyleSheetName.Replace("'", "''") & "'")
         KnownCSSClassNames.BeginInit()
         For Each lr As Data.DataRow In lrs
             lr.Delete()

@@ -65,6 +65,11 @@ Public Class StyleSheetServerTests
         Assert.Contains("box", lrNames)
         Assert.Contains("other", lrNames)
         Assert.DoesNotContain(WADStyleSheetServer.AvailableClassNames("td").Cast(Of DataRowView), Function(lr) lr("CSSCLASSNAME").ToString = "box")
+
+        ' Indentation and trailing blank lines with no "{" after them are parsed in one pass.
+        Dim lrParse As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() WADStyleSheetServer.LoadStyleSheet("job8.css", ".tail { }" & StrDup(40, vbLf) & StrDup(40, " "c)))
+        Assert.True(lrParse.Wait(10000))
+        Assert.Equal({"NULL.tail"}, ClassesOf("job8.css"))
     End Sub
 
     <Fact>
