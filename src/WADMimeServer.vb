@@ -46,23 +46,23 @@ Public Class WADMimeServer
     ''' empty table returns Nothing.
     ''' </summary>
     Public Shared Function GetDefaultDir(ByVal iMimetype As EnumMimeType) As String
-        Dim xx As DTSMimeDirectories.MIMEDIRECTORYRow
-        For Each xx In msDTSMimes.MIMEDIRECTORY.Rows
-            With xx
+        Dim lr As DTSMimeDirectories.MIMEDIRECTORYRow
+        For Each lr In msDTSMimes.MIMEDIRECTORY.Rows
+            With lr
                 Select Case iMimetype
                     Case EnumMimeType.CSS
                         If .MIMEDIR.ToLower.IndexOf("stylesheet") <> -1 Then
-                            Return MimeResolveDir(xx)
+                            Return MimeResolveDir(lr)
                         ElseIf .MIMEDIR.ToLower.IndexOf("css") <> -1 Then
-                            Return MimeResolveDir(xx)
+                            Return MimeResolveDir(lr)
                         End If
                     Case EnumMimeType.IMG
                         If .MIMEDIR.ToLower.IndexOf("image") <> -1 OrElse .MIMEDIR.ToLower.IndexOf("icon") <> -1 Then
-                            Return MimeResolveDir(xx)
+                            Return MimeResolveDir(lr)
                         End If
                     Case EnumMimeType.SCRIPT
                         If .MIMEDIR.ToLower.IndexOf("script") <> -1 Then
-                            Return MimeResolveDir(xx)
+                            Return MimeResolveDir(lr)
                         End If
                 End Select
             End With
@@ -180,8 +180,8 @@ Public Class WADMimeServer
                 ' Stored rows have lost their leading slash (RectifyMimeDirectoryEntry).
                 Dim ls_name As String = lrmime.NAME
                 If ls_name.StartsWith("/") Then ls_name = ls_name.Substring(1)
-                Dim xx As DTSMimeDirectories.MIMEDIRECTORYRow = BExCommonData.SelectSingleRow(msDTSMimes.MIMEDIRECTORY, "MIMEDIR = '" & ls_name & "'")
-                If xx Is Nothing Then
+                Dim lr_known As DTSMimeDirectories.MIMEDIRECTORYRow = BExCommonData.SelectSingleRow(msDTSMimes.MIMEDIRECTORY, "MIMEDIR = '" & ls_name & "'")
+                If lr_known Is Nothing Then
                     ' Rows for newly reported folders start unsynchronised with an empty mount.
                     ' Folders already listed are left unchanged.
                     RectifyMimeDirectoryEntry(msDTSMimes.MIMEDIRECTORY.AddMIMEDIRECTORYRow(False, lrmime.NAME, "", "", "", "", ""))
@@ -248,7 +248,7 @@ Public Class WADMimeServer
         If Not lsnew.EndsWith(BExFileServices.cDirSep) Then lsnew &= BExFileServices.cDirSep
         Return lsnew
     End Function
-    Friend Shared ReadOnly Property CurrentSystemMimeRootDirXX() As String
+    Friend Shared ReadOnly Property CurrentSystemMimeRootDir() As String
         Get
             ' %SYSTEM% in the configured mount point becomes the current BW system id.
             Return PubSettings.AppSettings.MimeSyncSettings.MimeMountPoint.Replace("%SYSTEM%", WADStatics.BWSystem)
