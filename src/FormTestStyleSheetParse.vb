@@ -38,7 +38,7 @@ Friend Class FormTestStyleSheetParse
 	''' <summary>
 	''' Grid starts with any class names already known.
 	''' </summary>
-	Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub FormTestStyleSheetParse_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		Me.txtCSSFN.RegGetValue("WADSTYLESHEETTEST", "REGFN", CType(3, com.sap.bi.et.common.BExControls.BExControlsConst.EnumRegMode))
 		Me.DataGrid1.DataSource = WADStyleSheetServer.KnownCSSClassNames
 	End Sub

@@ -23,7 +23,7 @@ Public Class ctlSyncMimeRepositorySyncSettings
 
     End Sub
 
-    Private Sub rbnDownloadAndRemove_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDownloadRemoveFilesAndFolders.CheckedChanged
+    Private Sub chkDownloadRemoveFilesAndFolders_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDownloadRemoveFilesAndFolders.CheckedChanged
 
     End Sub
 

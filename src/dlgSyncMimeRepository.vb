@@ -37,7 +37,7 @@ Public Class dlgSyncMimeRepository
 
     End Sub
 
-    Private Sub ctlSyncMimeRepository_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgSyncMimeRepository_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Swaps the designer's own data set for the shared MIMEDIRECTORY table. The table style
         ' maps by that table name, so the columns still apply.

@@ -25,7 +25,7 @@ Friend Class frmSyncMimeRepositorySyncSettings
 
 	End Sub
 
-	Private Sub rbnDownloadAndRemove_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDownloadRemove.CheckedChanged
+	Private Sub chkDownloadRemove_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDownloadRemove.CheckedChanged
 
 	End Sub
 
