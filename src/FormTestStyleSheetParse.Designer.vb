@@ -52,7 +52,7 @@ Partial Class FormTestStyleSheetParse
 		Me.txtCSSFN.InitReg = "C:\"
 		Me.txtCSSFN.Location = New System.Drawing.Point(9, 5)
 		Me.txtCSSFN.Mask = "All Files(*.*)|*.*"
-		Me.txtCSSFN.Mode = CType(0, com.sap.bi.et.common.BExControls.BExFileSelectBox.BExFileSelectMode)
+		Me.txtCSSFN.Mode = com.sap.bi.et.common.BExControls.BExFileSelectBox.BExFileSelectMode.OpenFile
 		Me.txtCSSFN.Name = "txtCSSFN"
 		Me.txtCSSFN.Size = New System.Drawing.Size(343, 20)
 		Me.txtCSSFN.TabIndex = 2

@@ -39,7 +39,7 @@ Friend Class FormTestStyleSheetParse
 	''' Grid starts with any class names already known.
 	''' </summary>
 	Private Sub FormTestStyleSheetParse_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-		Me.txtCSSFN.RegGetValue("WADSTYLESHEETTEST", "REGFN", CType(3, com.sap.bi.et.common.BExControls.BExControlsConst.EnumRegMode))
+		Me.txtCSSFN.RegGetValue("WADSTYLESHEETTEST", "REGFN", com.sap.bi.et.common.BExControls.BExControlsConst.EnumRegMode.ReadWrite)
 		Me.DataGrid1.DataSource = WADStyleSheetServer.KnownCSSClassNames
 	End Sub
 

@@ -10,9 +10,9 @@ Public Class WADImgSelectBox
 	Public Sub New()
 		MyBase.New()
 		InitializeComponent()
-		MyBase.Mode = CType(0, com.sap.bi.et.common.BExControls.BExFileSelectBox.BExFileSelectMode)
-		MyBase.Foldername = WADMimeServer.GetDefaultDir(WADMimeServer.EnumMimeType.img)
-		Me.Text = WADMimeServer.GetDefaultDir(WADMimeServer.EnumMimeType.img)
+		MyBase.Mode = com.sap.bi.et.common.BExControls.BExFileSelectBox.BExFileSelectMode.OpenFile
+		MyBase.Foldername = WADMimeServer.GetDefaultDir(WADMimeServer.EnumMimeType.IMG)
+		Me.Text = WADMimeServer.GetDefaultDir(WADMimeServer.EnumMimeType.IMG)
 
 	End Sub
 
