@@ -196,10 +196,8 @@ Public Class WADMimeServer
     ''' with the current language and system and committed, so it counts as unchanged.
     ''' </summary>
     Private Shared Sub RectifyMimeDirectoryEntry(ByVal ilr As DTSMimeDirectories.MIMEDIRECTORYRow)
-        Dim ls As String = ilr.MIMEDIR
         If ilr.MIMEDIR.StartsWith("/") Then
-            ls = ilr.MIMEDIR.Substring(1)
-            ilr.MIMEDIR = ls
+            ilr.MIMEDIR = ilr.MIMEDIR.Substring(1)
         End If
         ilr.TMSTMP = ""
         ilr.LANG = WADStatics.CurrentISOLang

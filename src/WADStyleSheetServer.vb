@@ -29,8 +29,7 @@ Public Class WADStyleSheetServer
             For Each iStyleSheet As String In StyleSheets
                 Dim ls As String = WADMimeServer.ResolveURLToFN(iStyleSheet)
                 If BExCommonData.SelectSingleRow(msDTSStyles.STYLESHEET, "STYLESHEET='" & iStyleSheet.Replace("'", "''") & "'") Is Nothing AndAlso File.Exists(ls) Then
-                    Dim ls2 As String = BExFileServices.FileToStringFN(ls)
-                    LoadStyleSheet(iStyleSheet, ls2)
+                    LoadStyleSheet(iStyleSheet, BExFileServices.FileToStringFN(ls))
                 End If
             Next
         End If

@@ -93,11 +93,10 @@ Public Class dlgSyncMimeRepository
     End Sub
 
     Private Sub btnConfigureAutomatic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfigureAutomatic.Click
-        Dim tmpfrm As System.Windows.Forms.Form
-        tmpfrm = New frmSyncMimeRepositorySyncSettings()
-        CType(tmpfrm, frmSyncMimeRepositorySyncSettings).MimeSyncSettings = wadconst.PubSettings.AppSettings.MimeSyncSettings
+        Dim lr_form As New frmSyncMimeRepositorySyncSettings()
+        lr_form.MimeSyncSettings = wadconst.PubSettings.AppSettings.MimeSyncSettings
 
-        wadconst.WADDialogStarter.ShowDialog(tmpfrm)
+        wadconst.WADDialogStarter.ShowDialog(lr_form)
     End Sub
 
     Private Sub btnEXIT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEXIT.Click
