@@ -15,7 +15,7 @@ Partial Class frmSyncMimeRepositorySyncSettings
 	Private components As System.ComponentModel.IContainer
 	Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 	Friend WithEvents Label3 As com.sap.bi.et.wad.ui.Forms.Label
-	Friend WithEvents GroupBox1 As ctlSyncMimeRepositorySyncSettings
+	Friend WithEvents ctlSyncSettings As ctlSyncMimeRepositorySyncSettings
 	Friend WithEvents TextBox4 As com.sap.bi.et.wad.ui.Forms.TextBox
 	Friend WithEvents Label2 As com.sap.bi.et.wad.ui.Forms.Label
 	Friend WithEvents txtBox As com.sap.bi.et.wad.ui.Forms.TextBox
@@ -38,14 +38,14 @@ Partial Class frmSyncMimeRepositorySyncSettings
 		Me.lblDownloadEveryN = New com.sap.bi.et.wad.ui.Forms.Label
 		Me.txtSystemList = New com.sap.bi.et.wad.ui.Forms.TextBox
 		Me.Label3 = New com.sap.bi.et.wad.ui.Forms.Label
-		Me.GroupBox1 = New ctlSyncMimeRepositorySyncSettings
+		Me.ctlSyncSettings = New ctlSyncMimeRepositorySyncSettings
 		Me.chkDownloadRemove = New com.sap.bi.et.wad.ui.Forms.CheckBox
 		Me.Label2 = New com.sap.bi.et.wad.ui.Forms.Label
 		Me.TextBox4 = New com.sap.bi.et.wad.ui.Forms.TextBox
 		Me.chkActive = New com.sap.bi.et.wad.ui.Forms.CheckBox
 		Me.btnOK = New com.sap.bi.et.wad.ui.Forms.Button
 		Me.btnCancel = New com.sap.bi.et.wad.ui.Forms.Button
-		Me.GroupBox1.SuspendLayout()
+		Me.ctlSyncSettings.SuspendLayout()
 		Me.SuspendLayout()
 		'
 		'txtBox
@@ -84,23 +84,23 @@ Partial Class frmSyncMimeRepositorySyncSettings
 		Me.Label3.Text = "Download only for Systems (Enter list separated by ; or leave blank for all) "
 		Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
 		'
-		'GroupBox1
+		'ctlSyncSettings
 		'
-		Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+		Me.ctlSyncSettings.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
 					Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-		Me.GroupBox1.Controls.Add(Me.chkDownloadRemove)
-		Me.GroupBox1.Controls.Add(Me.Label2)
-		Me.GroupBox1.Controls.Add(Me.TextBox4)
-		Me.GroupBox1.Controls.Add(Me.chkActive)
-		Me.GroupBox1.Controls.Add(Me.txtBox)
-		Me.GroupBox1.Controls.Add(Me.txtSystemList)
-		Me.GroupBox1.Controls.Add(Me.lblDownloadEveryN)
-		Me.GroupBox1.Controls.Add(Me.Label3)
-		Me.GroupBox1.Location = New System.Drawing.Point(0, 0)
-		Me.GroupBox1.Name = "GroupBox1"
-		Me.GroupBox1.Size = New System.Drawing.Size(496, 136)
-		Me.GroupBox1.TabIndex = 13
-		Me.GroupBox1.TabStop = True
+		Me.ctlSyncSettings.Controls.Add(Me.chkDownloadRemove)
+		Me.ctlSyncSettings.Controls.Add(Me.Label2)
+		Me.ctlSyncSettings.Controls.Add(Me.TextBox4)
+		Me.ctlSyncSettings.Controls.Add(Me.chkActive)
+		Me.ctlSyncSettings.Controls.Add(Me.txtBox)
+		Me.ctlSyncSettings.Controls.Add(Me.txtSystemList)
+		Me.ctlSyncSettings.Controls.Add(Me.lblDownloadEveryN)
+		Me.ctlSyncSettings.Controls.Add(Me.Label3)
+		Me.ctlSyncSettings.Location = New System.Drawing.Point(0, 0)
+		Me.ctlSyncSettings.Name = "ctlSyncSettings"
+		Me.ctlSyncSettings.Size = New System.Drawing.Size(496, 136)
+		Me.ctlSyncSettings.TabIndex = 13
+		Me.ctlSyncSettings.TabStop = True
 		'
 		'chkDownloadRemove
 		'
@@ -168,11 +168,11 @@ Partial Class frmSyncMimeRepositorySyncSettings
 		Me.ClientSize = New System.Drawing.Size(496, 173)
 		Me.Controls.Add(Me.btnCancel)
 		Me.Controls.Add(Me.btnOK)
-		Me.Controls.Add(Me.GroupBox1)
+		Me.Controls.Add(Me.ctlSyncSettings)
 		Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
 		Me.Name = "frmSyncMimeRepositorySyncSettings"
 		Me.Text = "Synchronize Local Mime Repository"
-		Me.GroupBox1.ResumeLayout(False)
+		Me.ctlSyncSettings.ResumeLayout(False)
 		Me.ResumeLayout(False)
 
 	End Sub

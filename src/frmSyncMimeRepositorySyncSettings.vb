@@ -36,11 +36,11 @@ Friend Class frmSyncMimeRepositorySyncSettings
 		Set(ByVal Value As WADMimeSyncSettings)
 			mMimeSyncSettings = Value
 			' read properties
-			GroupBox1.txtSystemList.Text = Value.DownloadSystemList
-			GroupBox1.chkDownloadActive.Checked = Value.DownloadActive
-			GroupBox1.chkDownloadRemoveFilesAndFolders.Checked = Value.RemoveNonExistentFilesandFolders
+			ctlSyncSettings.txtSystemList.Text = Value.DownloadSystemList
+			ctlSyncSettings.chkDownloadActive.Checked = Value.DownloadActive
+			ctlSyncSettings.chkDownloadRemoveFilesAndFolders.Checked = Value.RemoveNonExistentFilesandFolders
 			' Day count is shown through Text but read back through Value.
-			GroupBox1.nudEveryNDays.Text = Value.DownloadEveryNDays.ToString
+			ctlSyncSettings.nudEveryNDays.Text = Value.DownloadEveryNDays.ToString
 		End Set
 	End Property
 
@@ -49,10 +49,10 @@ Friend Class frmSyncMimeRepositorySyncSettings
 	''' </summary>
 	Private Sub FormToValues()
 		Log.Debug.Assert(Not mMimeSyncSettings Is Nothing, "No information provided", "")
-		mMimeSyncSettings.DownloadActive = GroupBox1.chkDownloadActive.Checked
-		mMimeSyncSettings.DownloadEveryNDays = Convert.ToInt32(GroupBox1.nudEveryNDays.Value)
-		mMimeSyncSettings.DownloadSystemList = GroupBox1.txtSystemList.Text
-		mMimeSyncSettings.RemoveNonExistentFilesandFolders = GroupBox1.chkDownloadRemoveFilesAndFolders.Checked
+		mMimeSyncSettings.DownloadActive = ctlSyncSettings.chkDownloadActive.Checked
+		mMimeSyncSettings.DownloadEveryNDays = Convert.ToInt32(ctlSyncSettings.nudEveryNDays.Value)
+		mMimeSyncSettings.DownloadSystemList = ctlSyncSettings.txtSystemList.Text
+		mMimeSyncSettings.RemoveNonExistentFilesandFolders = ctlSyncSettings.chkDownloadRemoveFilesAndFolders.Checked
 	End Sub
 	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 		FormToValues()

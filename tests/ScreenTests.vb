@@ -73,7 +73,7 @@ Public Class ScreenTests
             Using lrForm As New frmSyncMimeRepositorySyncSettings
                 lrForm.MimeSyncSettings = lrSettings
                 lrForm.Show()
-                With lrForm.GroupBox1
+                With lrForm.ctlSyncSettings
                     Assert.True(.chkDownloadActive.Checked)
                     Assert.Equal(7D, .nudEveryNDays.Value)
                     Assert.Equal("BWD", .txtSystemList.Text)
