@@ -135,9 +135,9 @@ Public Class WADStyleSheetServer
         KnownCSSClassNames.BeginInit()
         KnownCSSClassNames.BeginLoadData()
         While mc.Success
-            Dim s_options = mc.Value
+            Dim ls_selectors As String = mc.Value
             nextPosNames = 0
-            Dim mc2 As Match = rgNames.Match(s_options, 0)
+            Dim mc2 As Match = rgNames.Match(ls_selectors, 0)
             While mc2.Success
                 ' Pseudo-classes are skipped. A class written only as "a.x:hover" is therefore
                 ' never recorded.
@@ -158,7 +158,7 @@ Public Class WADStyleSheetServer
                     End If
                 End If
                 nextPosNames = mc2.Index + mc2.Length
-                mc2 = rgNames.Match(s_options, nextPosNames)
+                mc2 = rgNames.Match(ls_selectors, nextPosNames)
             End While
 
             nextPosBlock = mc.Index + mc.Length
