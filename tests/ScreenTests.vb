@@ -95,7 +95,7 @@ Public Class ScreenTests
     <Fact>
     Public Sub StyleSheetTestFormLoadsSavesAndRemembersItsFile()
         Dim ls_dir As String = NewFolder()
-        Dim ls_css As String = ls_dir & "job10.css"
+        Dim ls_css As String = ls_dir & "hint.css"
         WriteFile(ls_css, "span.hint { }")
         Dim ls_currentDir As String = Environment.CurrentDirectory
         Using lrForm As New FormTestStyleSheetParse

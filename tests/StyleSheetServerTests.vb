@@ -56,20 +56,20 @@ Public Class StyleSheetServerTests
 
     <Fact>
     Public Sub LoadStyleSheetRecordsTagClassPairsAndReplacesEarlierResults()
-        WADStyleSheetServer.LoadStyleSheet("job8.css", "td.cell, .note { color: red; }" & vbLf & "a.x:hover { } p { margin: 0 } /* .gone { } */")
-        Assert.Equal({"NULL.note", "td.cell"}, ClassesOf("job8.css"))
+        WADStyleSheetServer.LoadStyleSheet("sheet.css", "td.cell, .note { color: red; }" & vbLf & "a.x:hover { } p { margin: 0 } /* .gone { } */")
+        Assert.Equal({"NULL.note", "td.cell"}, ClassesOf("sheet.css"))
 
-        WADStyleSheetServer.LoadStyleSheet("job8.css", "div.box { } .other { }")
-        Assert.Equal({"NULL.other", "div.box"}, ClassesOf("job8.css"))
+        WADStyleSheetServer.LoadStyleSheet("sheet.css", "div.box { } .other { }")
+        Assert.Equal({"NULL.other", "div.box"}, ClassesOf("sheet.css"))
         Dim lrNames As String() = WADStyleSheetServer.AvailableClassNames("div").Cast(Of DataRowView).Select(Function(lr) lr("CSSCLASSNAME").ToString).ToArray
         Assert.Contains("box", lrNames)
         Assert.Contains("other", lrNames)
         Assert.DoesNotContain(WADStyleSheetServer.AvailableClassNames("td").Cast(Of DataRowView), Function(lr) lr("CSSCLASSNAME").ToString = "box")
 
         ' Indentation and trailing blank lines with no "{" after them are parsed in one pass.
-        Dim lrParse As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() WADStyleSheetServer.LoadStyleSheet("job8.css", ".tail { }" & StrDup(40, vbLf) & StrDup(40, " "c)))
+        Dim lrParse As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() WADStyleSheetServer.LoadStyleSheet("sheet.css", ".tail { }" & StrDup(40, vbLf) & StrDup(40, " "c)))
         Assert.True(lrParse.Wait(10000))
-        Assert.Equal({"NULL.tail"}, ClassesOf("job8.css"))
+        Assert.Equal({"NULL.tail"}, ClassesOf("sheet.css"))
     End Sub
 
     <Fact>
